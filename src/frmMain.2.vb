@@ -1,0 +1,449 @@
+Imports System
+Imports System.Data.OleDb
+Imports System.Data.Odbc
+Imports System.Security.Cryptography
+Imports System.Data.SqlClient
+Imports Microsoft.Win32
+Imports Microsoft.VisualBasic.DateAndTime
+Imports Microsoft.SqlServer
+Imports combit.ListLabel24
+Imports System.Globalization.CultureInfo
+Imports System.Drawing.Printing
+Imports System.Data.SqlTypes
+Imports System.Threading.Thread
+
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents LL As combit.ListLabel24.ListLabel
+
+    Public Shared Sub Main()
+        Application.EnableVisualStyles()
+        Application.Run(New frmMain())
+    End Sub
+
+    ''' <summary>
+    ''' Profiles are read as sections Database1, Database2, and so on. The walk stops at the first
+    ''' empty "Titel", so profiles after a gap are not listed.
+    ''' </summary>
+    Private Sub Create_DataBase_Menu()
+
+        Dim mValue As String = ""
+        Dim i As Integer = 0
+        i = 1
+
+        mValue = Get_InI("Database" & i, "Titel")
+
+        While mValue <> ""
+
+            AddMenu(mValue)
+
+            i = i + 1
+            mValue = Get_InI("Database" & i, "Titel")
+
+        End While
+
+    End Sub
+
+    Private Sub AddMenu(ByVal MyValue As String)
+
+        Dim subItem As New ToolStripMenuItem
+        subItem.Text = MyValue
+        DatabasesToolStripMenuItem.DropDownItems.Add(subItem)
+
+    End Sub
+
+    ''' <summary>
+    ''' Settings are written even when the close is cancelled below, so the current field values are
+    ''' stored on every close attempt.
+    ''' </summary>
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        If Running Then
+            MsgBox("Verarbeitung läuft, Programm kann nicht beendet werden", vbCritical, PKtName)
+            e.Cancel = True
+        End If
+
+        Write_INI("Settings", "Server", TextBoxSQL1.Text)
+        Write_INI("Settings", "Port", TextBoxSQL2.Text)
+        Write_INI("Settings", "Datenbank", TextBoxSQL3.Text)
+        Write_INI("Settings", "Benutzername", TextBoxSQL4.Text)
+        ' The password is stored through TestEncoding, and Form1_Load reads it back through
+        ' TestDecoding; the two must stay paired.
+        Write_INI("Settings", "Passwort", TestEncoding(TextBoxSQL5.Text))
+
+        If CheckBox1.Checked Then
+            Write_INI("Settings", "Direkt", "1")
+        Else
+            Write_INI("Settings", "Direkt", "0")
+        End If
+
+        ' The position is keyed by the form name; Form1_Load reads "Left" and "Top" back from the
+        ' same section.
+        Write_INI(Me.Name, "Left", Me.Location.X)
+        Write_INI(Me.Name, "Top", Me.Location.Y)
+
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+
+        Dim SerNum As String = ""
+        Dim Tried As Boolean = False
+        Dim StartPath As String = ""
+        Dim cc As String = ""
+
+        VerSchlüsslePasswörter = True
+
+        PKtName = "PowerAppPrinter"
+        Me.Text = PKtName
+        ' The licence secret is built from the C: drive serial, so a serial number validates only
+        ' on a machine whose drive yields the same secret.
+        HDDSerial = GetDriveSerialNumber("c:")
+        secretPhase = "PAP-" & HDDSerial
+        StartPath = Application.StartupPath
+
+        ' All three file names point to the same mysystem.ini in the start folder.
+        IniFileNameUser = AddBackslash(StartPath, "\") & "mysystem.ini"
+        IniFileName = AddBackslash(StartPath, "\") & "mysystem.ini"
+        MasterIniFileName = AddBackslash(StartPath, "\") & "mysystem.ini"
+
+        Dim tr As Object = TestDecoding("F70/13UdHXE8otKKhr7By8/8vITcIL4vvrCEAgkv6Qs=")
+
+        SerNum = Get_InI(PKtName, "Seriennummer", "")
+
+        Dim Validate As New SKGL.Validate
+        Validate.secretPhase = secretPhase
+        Validate.Key = SerNum
+        ' An empty or wrong "Seriennummer" lands in the trial branch, which also hides the timer
+        ' button and its labels.
+        If Validate.IsValid Then
+            Trial = False
+            Me.Text = PKtName
+            ToolStripStatusLabel1.Text = SerNum
+
+            SeriennummerAnfordernToolStripMenuItem.Enabled = False
+            SeriennummerEingebenToolStripMenuItem.Enabled = False
+
+        Else
+
+            Me.Text = Me.Text & " (Trial)"
+            Trial = True
+            ButtonTimer.Visible = False
+            Label20.Visible = False
+            Label21.Visible = False
+            ToolStripStatusLabel1.Text = "Unregistriert"
+
+        End If
+
+        ToolStripStatusLabel1.Width = 1000
+
+        ' This takes the rest of the strip after the fixed 1000 px label and a 20 px margin, e.g.
+        ' a 1400 px strip leaves 380 px. A strip narrower than 1020 px gives a negative width.
+        ToolStripStatusLabel5.Width = StatusStrip1.Width - ToolStripStatusLabel1.Width - 20
+        ToolStripStatusLabel5.Text = StartPath
+
+        ' Only "Left" is checked, so CInt fails if "Top" is missing or either value is not
+        ' numeric.
+        If Get_InI(Me.Name, "Left") = "" Then
+            Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Else
+
+            Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+            Me.Location = New System.Drawing.Point(CInt(Get_InI(Me.Name, "Left")), CInt(Get_InI(Me.Name, "Top")))
+
+        End If
+
+        cmbConnection.Items.Add("SQL-Server")
+        ComboBoxDruckType.Items.Add("Label")
+        ComboBoxDruckType.Items.Add("Report")
+        ComboBoxDruckType.SelectedIndex = 0
+
+
+        Create_DataBase_Menu()
+
+        ' This runs before StartMinimized and StartTimerOnStart are checked below.
+        CommandLineParameter()
+
+        If Get_InI("Settings", "Typ") = "" Then
+            Write_INI("Settings", "Typ", "0")
+        End If
+
+        If Get_InI("Settings", "Minimized") = "" Then
+            Write_INI("Settings", "Minimized", "0")
+        End If
+
+        If Get_InI("Settings", "StarteTimer") = "" Then
+            Write_INI("Settings", "StarteTimer", "0")
+        End If
+
+        If Get_InI("Settings", "InterVal") = "" Then
+            Write_INI("Settings", "InterVal", "15")
+        End If
+
+        ' After the defaults above, the key always exists. Val gives 0 for non-numeric text, and
+        ' the clamp turns that into 5 and writes it back.
+        MyInterVal = CInt(Val(Get_InI("Settings", "InterVal", "90")))
+        If MyInterVal < 5 Then
+            MyInterVal = 5
+            Write_INI("Settings", "InterVal", "5")
+        End If
+
+        If StartMinimized Or Get_InI("Settings", "Minimized", "0") = "1" Then
+            Me.WindowState = FormWindowState.Minimized
+            ' The form is also removed from the taskbar, so it has no visible window until it is
+            ' shown again.
+            Me.ShowInTaskbar = False
+            Me.Hide()
+        Else
+            Me.Show()
+        End If
+
+        Application.DoEvents()
+
+        Application.DoEvents()
+
+        ' Index 0 is "SQL-Server", the only item added to this list.
+        cmbConnection.SelectedIndex = 0
+
+        Application.DoEvents()
+
+        Application.DoEvents()
+
+        TextBoxSQL1.Text = Get_InI("Settings", "Server")
+        TextBoxSQL2.Text = Get_InI("Settings", "Port", "1433")
+        TextBoxSQL3.Text = Get_InI("Settings", "Datenbank")
+        TextBoxSQL4.Text = Get_InI("Settings", "Benutzername")
+        TextBoxSQL5.Text = TestDecoding(Get_InI("Settings", "Passwort"))
+
+        ' Only a value that Val reads as exactly 1 ticks the box; empty or other text leaves it
+        ' unticked.
+        If CLng(Val(Get_InI("Settings", "Direkt"))) = 1 Then
+            CheckBox1.Checked = True
+        Else
+            CheckBox1.Checked = False
+        End If
+
+        ' The timer starts only after the connection fields above are filled.
+        If StartTimerOnStart Or Get_InI("Settings", "StarteTimer", "0") = "1" Then
+            StartmyTimer(True)
+
+        End If
+
+        Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
+
+        If Debugger.IsAttached Then
+            ' Button1 is shown only while a debugger is attached.
+            Button1.Visible = True
+        Else
+            Button1.Visible = False
+        End If
+
+
+        If URLErreichbar("www.google.de") Then
+
+            cc = cc
+
+        Else
+
+            cc = cc
+
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' This uses the same numbered walk as Create_DataBase_Menu and calls PrintDataBaseValues for
+    ''' each profile, with DoEvents keeping the window responsive.
+    ''' </summary>
+    Private Sub SyncMyDataBases()
+
+        Dim I As Integer = 0
+        Dim mValue As String = ""
+
+        I = 1
+
+        mValue = Get_InI("Database" & I, "Titel")
+
+        While mValue <> ""
+
+            Application.DoEvents()
+
+            PrintDataBaseValues(I, True)
+
+            I = I + 1
+            mValue = Get_InI("Database" & I, "Titel")
+
+            Application.DoEvents()
+            Application.DoEvents()
+
+        End While
+
+    End Sub
+
+    Private Sub ConnectNewDataBase()
+
+        Dim lokString As String = ""
+        Dim i As Integer
+        Dim c As Boolean = False
+
+        If cmbConnection.Text = "" Then
+            MsgBox("Bitte Verbindungsart angeben")
+            Exit Sub
+        End If
+
+        lokString = MyDataBaseConnection(cmbConnection.SelectedIndex)
+
+        If lokString = "" Then
+            MsgBox("Bitte gültige Daten abgeben")
+            Exit Sub
+        End If
+
+        ' Save stays disabled unless both the connection test and the table listing succeed.
+        ButtonSave.Enabled = False
+
+        Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+        '###################################################################################################
+        '------------------------->   CONNECTION TESTEN
+
+        i = cmbConnection.SelectedIndex
+        Select Case i
+
+            Case 0 ' SQL
+                c = TestConnection(lokString)
+            Case 1 ' ODBC
+                c = TestConnectionODBC(lokString)
+            Case Else ' Access
+                c = TestConnection(lokString)
+
+        End Select
+
+
+        '###################################################################################################
+
+        If c Then
+
+            '------------------------->   LISTE DER TABELLEN
+
+            Select Case cmbConnection.SelectedIndex
+                Case 0 ' SQL
+                    c = List_Schemas(ComboBoxMasterTabelle, lokString)
+                    ' The slave table list is filled only for print type 1 ("Report").
+                    If ComboBoxDruckType.SelectedIndex = 1 Then
+                        c = List_Schemas(ComboBoxSlaveTabelle, lokString)
+                    End If
+                Case 1 ' ODBC
+                    ' The radio button chooses whether ODBC tables or views are listed.
+                    If RadioButtonConnect.Checked Then ' Für eine Verbindung
+                        c = List_TablesODBC(ComboBoxMasterTabelle, lokString)
+                        If ComboBoxDruckType.SelectedIndex = 1 Then
+                            c = List_TablesODBC(ComboBoxSlaveTabelle, lokString)
+                        End If
+                    Else
+                        c = List_ViewsODBC(ComboBoxMasterTabelle, lokString)
+                        If ComboBoxDruckType.SelectedIndex = 1 Then
+                            c = List_ViewsODBC(ComboBoxSlaveTabelle, lokString)
+                        End If
+                    End If
+
+                Case 2 ' Access
+                    c = List_AccessTables(ComboBoxMasterTabelle, lokString)
+                    If ComboBoxDruckType.SelectedIndex = 1 Then
+                        c = List_AccessTables(ComboBoxSlaveTabelle, lokString)
+                    End If
+
+            End Select
+
+            '###################################################################################################
+
+
+            If c Then
+
+
+                '------------------------->   MENÜINHALTE INITIALISIEREN
+
+                ButtonConnect.Enabled = False
+
+                If ComboBoxMasterTabelle.Items.Count > 0 Then
+                    ComboBoxMasterTabelle.SelectedIndex = 0
+                End If
+
+                If ComboBoxDruckType.SelectedIndex = 1 Then
+
+                    If ComboBoxSlaveTabelle.Items.Count > 0 Then
+                        ComboBoxSlaveTabelle.SelectedIndex = 0
+                    End If
+
+                End If
+
+                ButtonSave.Enabled = True
+                ' The connection type is locked after a successful connect; NewItem unlocks it.
+                cmbConnection.Enabled = False
+
+            End If
+
+        End If
+
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+
+    End Sub
+
+    ''' <summary>
+    ''' CheckBox1 ticked passes False to CreateConnenctionSQL. An index other than 0 to 2 returns
+    ''' "", which ConnectNewDataBase rejects.
+    ''' </summary>
+    Private Function MyDataBaseConnection(ByVal MyValue As Integer) As String
+
+        Dim mReturn As String = ""
+        Dim c As Boolean
+
+        If CheckBox1.Checked Then
+            c = False
+
+        Else
+            c = True
+        End If
+
+        Select Case MyValue
+
+            Case 0 ' SQL
+                mReturn = CreateConnenctionSQL(TextBoxSQL1.Text, TextBoxSQL3.Text, TextBoxSQL2.Text, TextBoxSQL4.Text, TextBoxSQL5.Text, c)
+            Case 1 ' ODBC
+                mReturn = CreateConnenctionODBC(TextBoxODBC1.Text, TextBoxODBC2.Text, TextBoxODBC3.Text)
+            Case 2 ' Access
+                mReturn = CreateConnenctionAccess(Label22.Text, TextBoxAccess1.Text)
+
+        End Select
+
+        Return mReturn
+
+    End Function
+
+
+    ''' <summary>
+    ''' This resets the profile editor so a new connection can be tested and saved.
+    ''' </summary>
+    Private Sub NewItem()
+
+
+        cmbConnection.Enabled = True
+
+        ComboBoxReportSearch.Items.Clear()
+        ComboBoxMasterTabelle.Items.Clear()
+        ComboBoxSlaveTabelle.Items.Clear()
+        ComboBoxReportMaster.Items.Clear()
+        ComboBoxReportSlave.Items.Clear()
+        ComboBoxLabelSearch.Items.Clear()
+
+        lblDataBaseNumer.Text = ""
+
+        ButtonConnect.Enabled = True
+        ButtonSave.Enabled = False
+
+    End Sub
+
+
+End Class
