@@ -445,5 +445,100 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeendenToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub EinstellungenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EinstellungenToolStripMenuItem.Click
+        Using Einstellungen As New frmDatabase
+            Einstellungen.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Shows the value the serial number is made for, so that the user can pass it on.
+    ''' </summary>
+    Private Sub SeriennummerAnfordernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SeriennummerAnfordernToolStripMenuItem.Click
+        InputBox("Bitte diesen Wert für die Seriennummer angeben:", PKtName, HDDSerial)
+    End Sub
+
+    Private Sub SeriennummerEingebenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SeriennummerEingebenToolStripMenuItem.Click
+
+        Dim SerNum As String = InputBox("Seriennummer:", PKtName)
+        If SerNum = "" Then Exit Sub
+
+        Dim Validate As New SKGL.Validate
+        Validate.secretPhase = secretPhase
+        Validate.Key = SerNum
+        If Validate.IsValid Then
+            Write_INI(PKtName, "Seriennummer", SerNum)
+            Trial = False
+            Me.Text = PKtName
+            ToolStripStatusLabel1.Text = SerNum
+            SeriennummerAnfordernToolStripMenuItem.Enabled = False
+            SeriennummerEingebenToolStripMenuItem.Enabled = False
+        Else
+            MsgBox("Die Seriennummer ist ungültig", vbCritical, PKtName)
+        End If
+
+    End Sub
+
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        MsgBox(PKtName & " Version " & My.Application.Info.Version.ToString, vbInformation, PKtName)
+    End Sub
+
+    Private Sub NotifyIcon2_DoubleClick(sender As Object, e As EventArgs) Handles NotifyIcon2.DoubleClick
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        Me.ShowInTaskbar = True
+    End Sub
+
+    ''' <summary>
+    ''' True counts down MyInterVal minutes to the next SyncMyDataBases; False stops the countdown.
+    ''' </summary>
+    Private Sub StartmyTimer(ByVal Starten As Boolean)
+
+        If Starten Then
+            TimmerStartet = True
+            Minuten = MyInterVal
+            Sekunden = 0
+            Label21.Text = Minuten & " min"
+            Timer1.Start()
+            ButtonTimer.Text = "Stoppe Timer"
+        Else
+            Timer1.Stop()
+            TimmerStartet = False
+            ButtonTimer.Text = "Starte Timer"
+        End If
+
+    End Sub
+
+    Private Sub ButtonTimer_Click(sender As Object, e As EventArgs) Handles ButtonTimer.Click
+        StartmyTimer(Not TimmerStartet)
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+
+        If Sekunden > 0 Then
+            Sekunden = Sekunden - 1
+        ElseIf Minuten > 0 Then
+            Minuten = Minuten - 1
+            Sekunden = 59
+        End If
+
+        ' The label shows the minutes begun, e.g. 14 min 30 s as "15 min".
+        Label21.Text = Minuten + If(Sekunden > 0, 1, 0) & " min"
+
+        If Minuten = 0 And Sekunden = 0 Then
+            ' The countdown waits while the profiles print, so that a tick does not start them again.
+            Timer1.Stop()
+            If Not Running Then SyncMyDataBases()
+            If TimmerStartet Then StartmyTimer(True)
+        End If
+
+    End Sub
+
+    Private Sub PrintDataBaseValues(ByVal Nummer As Integer, ByVal Automatik As Boolean)
+    End Sub
 
 End Class

@@ -1,0 +1,71 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Test helper: starts the program's main form on a fresh mysystem.ini and answers the modal
+''' boxes that a job opens, so that no test leaves one open.
+''' </summary>
+Public Class Dialoge
+    Implements IDisposable
+
+    ''' <summary>The text of each message box, in order.</summary>
+    Public ReadOnly Meldungen As New List(Of String)
+    ''' <summary>What an input box is answered with.</summary>
+    Public Eingabe As String = ""
+    ''' <summary>Run on any other modal form, in place of the answer.</summary>
+    Public Bei As Action(Of Form)
+
+    Private WithEvents Uhr As New Timer With {.Interval = 50}
+
+    Public Shared ReadOnly Ordner As String = Application.StartupPath
+    Public Shared ReadOnly IniDatei As String = Path.Combine(Ordner, "mysystem.ini")
+
+    Public Sub New(Optional ByVal Ini As String = "")
+        File.WriteAllText(IniDatei, Ini)
+        Uhr.Start()
+    End Sub
+
+    Public Shared Function Starte() As PowerAppPrinter.frmMain
+        Dim Form As New PowerAppPrinter.frmMain
+        Form.Show()
+        Application.DoEvents()
+        Return Form
+    End Function
+
+    ''' <summary>Lets the form's own events run for the given time.</summary>
+    Public Shared Sub Warte(ByVal Millisekunden As Integer)
+        Dim Ende As Date = Now.AddMilliseconds(Millisekunden)
+        Do While Now < Ende
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Sub Uhr_Tick(sender As Object, e As EventArgs) Handles Uhr.Tick
+        For Each Form As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not Form.Modal Then Continue For
+            Dim Text = Form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If Text IsNot Nothing Then
+                Meldungen.Add(Text.GetValue(Form))
+            ElseIf Bei IsNot Nothing Then
+                Bei(Form)
+                Continue For
+            Else
+                For Each Feld In Form.Controls.OfType(Of TextBox)()
+                    Feld.Text = Eingabe
+                Next
+            End If
+            CType(Form.AcceptButton, Button).PerformClick()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Uhr.Dispose()
+        For Each Form As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If TypeOf Form Is PowerAppPrinter.frmMain Then CType(Form, PowerAppPrinter.frmMain).Running = False
+            Form.Close()
+            Form.Dispose()
+        Next
+        File.Delete(IniDatei)
+    End Sub
+
+End Class
