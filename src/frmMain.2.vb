@@ -538,6 +538,40 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub ButtonConnect_Click(sender As Object, e As EventArgs) Handles ButtonConnect.Click
+        ConnectNewDataBase()
+    End Sub
+
+    ''' <summary>
+    ''' The two settings boxes lie on one another: the print type decides which one is seen.
+    ''' </summary>
+    Private Sub ComboBoxDruckType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxDruckType.SelectedIndexChanged
+        GroupBoxLabel.Visible = (ComboBoxDruckType.SelectedIndex = 0)
+        GroupBoxReport.Visible = (ComboBoxDruckType.SelectedIndex = 1)
+    End Sub
+
+    Private Sub ComboBoxMasterTabelle_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxMasterTabelle.SelectedIndexChanged
+
+        ' Index 0 is "Bitte wählen".
+        If ComboBoxMasterTabelle.SelectedIndex < 1 Then Exit Sub
+
+        Dim lokString As String = MyDataBaseConnection(cmbConnection.SelectedIndex)
+        List_Felder(ComboBoxLabelIDField, lokString, ComboBoxMasterTabelle.Text)
+        List_Felder(ComboBoxLabelSearch, lokString, ComboBoxMasterTabelle.Text)
+        List_Felder(ComboBoxReportSearch, lokString, ComboBoxMasterTabelle.Text)
+        List_Felder(ComboBoxReportMaster, lokString, ComboBoxMasterTabelle.Text)
+
+    End Sub
+
+    Private Sub ComboBoxSlaveTabelle_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxSlaveTabelle.SelectedIndexChanged
+        If ComboBoxSlaveTabelle.SelectedIndex < 1 Then Exit Sub
+        List_Felder(ComboBoxReportSlave, MyDataBaseConnection(cmbConnection.SelectedIndex), ComboBoxSlaveTabelle.Text)
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then Label22.Text = OpenFileDialog1.FileName
+    End Sub
+
     Private Sub PrintDataBaseValues(ByVal Nummer As Integer, ByVal Automatik As Boolean)
     End Sub
 

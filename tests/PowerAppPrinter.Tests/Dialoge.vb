@@ -18,6 +18,8 @@ Public Class Dialoge
 
     Public Shared ReadOnly Ordner As String = Application.StartupPath
     Public Shared ReadOnly IniDatei As String = Path.Combine(Ordner, "mysystem.ini")
+    ''' <summary>The files a test made, deleted at its end.</summary>
+    Public Shared ReadOnly Dateien As New List(Of String)
 
     Public Sub New(Optional ByVal Ini As String = "")
         File.WriteAllText(IniDatei, Ini)
@@ -29,6 +31,37 @@ Public Class Dialoge
         Form.Show()
         Application.DoEvents()
         Return Form
+    End Function
+
+    ''' <summary>Makes the SQLite database Name in the program's folder from Sql.</summary>
+    Public Shared Sub Datenbank(ByVal Name As String, ByVal Sql As String)
+        Dim Datei As String = Path.Combine(Ordner, Name & ".sqlite")
+        File.Delete(Datei)
+        Dateien.Add(Datei)
+        Using Verbindung As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Datei)
+            Verbindung.Open()
+            Using Befehl = Verbindung.CreateCommand()
+                Befehl.CommandText = Sql
+                Befehl.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The first column of the rows of Sql in the SQLite database Name.</summary>
+    Public Shared Function Werte(ByVal Name As String, ByVal Sql As String) As List(Of Object)
+        Dim Liste As New List(Of Object)
+        Using Verbindung As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Ordner, Name & ".sqlite"))
+            Verbindung.Open()
+            Using Befehl = Verbindung.CreateCommand()
+                Befehl.CommandText = Sql
+                Using Leser = Befehl.ExecuteReader()
+                    While Leser.Read()
+                        Liste.Add(Leser(0))
+                    End While
+                End Using
+            End Using
+        End Using
+        Return Liste
     End Function
 
     ''' <summary>Lets the form's own events run for the given time.</summary>
@@ -65,7 +98,9 @@ Public Class Dialoge
             Form.Close()
             Form.Dispose()
         Next
-        File.Delete(IniDatei)
+        For Each Datei In Dateien.Append(IniDatei)
+            File.Delete(Datei)
+        Next
     End Sub
 
 End Class
