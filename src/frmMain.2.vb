@@ -50,6 +50,7 @@ Partial Public Class frmMain
 
         Dim subItem As New ToolStripMenuItem
         subItem.Text = MyValue
+        AddHandler subItem.Click, AddressOf DatabaseMenuItem_Click
         DatabasesToolStripMenuItem.DropDownItems.Add(subItem)
 
     End Sub
@@ -570,6 +571,97 @@ Partial Public Class frmMain
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then Label22.Text = OpenFileDialog1.FileName
+    End Sub
+
+    Private Sub NeuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
+        NewItem()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the form as section "Database" & N: N is the loaded profile, or else the first number
+    ''' without a Titel.
+    ''' </summary>
+    Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
+
+        ' The walk over the profiles stops at the first empty Titel.
+        If TextBoxSQL6.Text = "" Then
+            MsgBox("Bitte einen Titel angeben", vbExclamation, PKtName)
+            Exit Sub
+        End If
+
+        Dim Nummer As Integer = CInt(Val(lblDataBaseNumer.Text))
+        If Nummer = 0 Then
+            Nummer = 1
+            While Get_InI("Database" & Nummer, "Titel") <> ""
+                Nummer = Nummer + 1
+            End While
+        End If
+
+        Dim Section As String = "Database" & Nummer
+        Dim Report As Boolean = (ComboBoxDruckType.SelectedIndex = 1)
+
+        Write_INI(Section, "Titel", TextBoxSQL6.Text)
+        Write_INI(Section, "Server", TextBoxSQL1.Text)
+        Write_INI(Section, "Port", TextBoxSQL2.Text)
+        Write_INI(Section, "Datenbank", TextBoxSQL3.Text)
+        Write_INI(Section, "Benutzername", TextBoxSQL4.Text)
+        Write_INI(Section, "Passwort", TestEncoding(TextBoxSQL5.Text))
+        Write_INI(Section, "Direkt", If(CheckBox1.Checked, "1", "0"))
+        Write_INI(Section, "DruckTyp", ComboBoxDruckType.Text)
+        Write_INI(Section, "MasterTabelle", ComboBoxMasterTabelle.Text)
+        Write_INI(Section, "SlaveTabelle", ComboBoxSlaveTabelle.Text)
+        If Report Then
+            Write_INI(Section, "MasterFeld", ComboBoxReportMaster.Text)
+            Write_INI(Section, "SlaveFeld", ComboBoxReportSlave.Text)
+        Else
+            Write_INI(Section, "IDFeld", ComboBoxLabelIDField.Text)
+        End If
+        Write_INI(Section, "Feld", If(Report, ComboBoxReportSearch, ComboBoxLabelSearch).Text)
+        Write_INI(Section, "Wert", If(Report, TextBoxReportSearch, TextBoxLabelSearch).Text)
+        Write_INI(Section, "WertNachDruck", If(Report, TextBoxReportReplace, TextBoxLabelReplace).Text)
+
+        lblDataBaseNumer.Text = Nummer
+        DatabasesToolStripMenuItem.DropDownItems.Clear()
+        Create_DataBase_Menu()
+
+    End Sub
+
+    ''' <summary>
+    ''' An item of the Databases menu loads the profile of its place, from 1.
+    ''' </summary>
+    Private Sub DatabaseMenuItem_Click(sender As Object, e As EventArgs)
+
+        Dim Nummer As Integer = DatabasesToolStripMenuItem.DropDownItems.IndexOf(sender) + 1
+        Dim Section As String = "Database" & Nummer
+
+        NewItem()
+        TextBoxSQL6.Text = Get_InI(Section, "Titel")
+        TextBoxSQL1.Text = Get_InI(Section, "Server")
+        TextBoxSQL2.Text = Get_InI(Section, "Port")
+        TextBoxSQL3.Text = Get_InI(Section, "Datenbank")
+        TextBoxSQL4.Text = Get_InI(Section, "Benutzername")
+        TextBoxSQL5.Text = TestDecoding(Get_InI(Section, "Passwort"))
+        CheckBox1.Checked = (Get_InI(Section, "Direkt") = "1")
+        ComboBoxDruckType.SelectedItem = Get_InI(Section, "DruckTyp")
+
+        ConnectNewDataBase()
+
+        Dim Report As Boolean = (ComboBoxDruckType.SelectedIndex = 1)
+        Dim Feld As ComboBox = If(Report, ComboBoxReportSearch, ComboBoxLabelSearch)
+        Dim Wert As TextBox = If(Report, TextBoxReportSearch, TextBoxLabelSearch)
+        Dim WertNachDruck As TextBox = If(Report, TextBoxReportReplace, TextBoxLabelReplace)
+
+        ComboBoxMasterTabelle.SelectedItem = Get_InI(Section, "MasterTabelle")
+        ComboBoxSlaveTabelle.SelectedItem = Get_InI(Section, "SlaveTabelle")
+        ComboBoxReportMaster.SelectedItem = Get_InI(Section, "MasterFeld")
+        ComboBoxReportSlave.SelectedItem = Get_InI(Section, "SlaveFeld")
+        ComboBoxLabelIDField.SelectedItem = Get_InI(Section, "IDFeld")
+        Feld.SelectedItem = Get_InI(Section, "Feld")
+        Wert.Text = Get_InI(Section, "Wert")
+        WertNachDruck.Text = Get_InI(Section, "WertNachDruck")
+
+        lblDataBaseNumer.Text = Nummer
+
     End Sub
 
     Private Sub PrintDataBaseValues(ByVal Nummer As Integer, ByVal Automatik As Boolean)

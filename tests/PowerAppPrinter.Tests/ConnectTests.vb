@@ -2,24 +2,10 @@ Imports PowerAppPrinter.mdlDatabase
 
 Public Class ConnectTests
 
-    Private Const Lager As String = "CREATE TABLE Auftrag (ID INT, Kunde VARCHAR(50), Status INT, Gedruckt DATETIME);" &
-        "CREATE TABLE Position (AuftragID INT, Artikel NVARCHAR(50), Menge FLOAT);" &
-        "INSERT INTO Auftrag VALUES (1, 'Meier', 0, NULL);"
-
-    Private Shared Function Verbinde(ByVal Datenbank As String, ByVal DruckTyp As String) As PowerAppPrinter.frmMain
-        Dialoge.Datenbank("Lager", Lager)
-        Dim Form = Dialoge.Starte()
-        Form.ComboBoxDruckType.SelectedItem = DruckTyp
-        Form.TextBoxSQL1.Text = "localhost"
-        Form.TextBoxSQL3.Text = Datenbank
-        Form.ButtonConnect.PerformClick()
-        Return Form
-    End Function
-
     <Fact>
     Public Sub Connect_ListetDieTabellenUndGibtSpeichernFrei()
         Using Boxen As New Dialoge()
-            Dim Form = Verbinde("Lager", "Label")
+            Dim Form = Dialoge.Verbinde("Lager", "Label")
             Assert.Equal({"Bitte wählen", "Auftrag", "Position"}, Form.ComboBoxMasterTabelle.Items.Cast(Of Object).Select(Function(i) i.ToString()))
             Assert.Empty(Form.ComboBoxSlaveTabelle.Items)
             Assert.True(Form.ButtonSave.Enabled)
@@ -31,7 +17,7 @@ Public Class ConnectTests
     <Fact>
     Public Sub Connect_MitReport_ListetAuchDie2TabelleUndZeigtDenReportKasten()
         Using Boxen As New Dialoge()
-            Dim Form = Verbinde("Lager", "Report")
+            Dim Form = Dialoge.Verbinde("Lager", "Report")
             Assert.Equal(3, Form.ComboBoxSlaveTabelle.Items.Count)
             Assert.True(Form.GroupBoxReport.Visible)
             Assert.False(Form.GroupBoxLabel.Visible)
@@ -41,7 +27,7 @@ Public Class ConnectTests
     <Fact>
     Public Sub Connect_OhneDatenbankOderMitUnbekannter_ListetNichts()
         Using Boxen As New Dialoge()
-            Dim Form = Verbinde("Unbekannt", "Label")
+            Dim Form = Dialoge.Verbinde("Unbekannt", "Label")
             Assert.Empty(Form.ComboBoxMasterTabelle.Items)
             Assert.False(Form.ButtonSave.Enabled)
             Assert.Empty(Boxen.Meldungen)
@@ -55,7 +41,7 @@ Public Class ConnectTests
     <Fact>
     Public Sub Tabellenwahl_ListetDieSpaltenInDenFeldlisten()
         Using Boxen As New Dialoge()
-            Dim Form = Verbinde("Lager", "Report")
+            Dim Form = Dialoge.Verbinde("Lager", "Report")
             Form.ComboBoxMasterTabelle.SelectedItem = "Auftrag"
             Form.ComboBoxSlaveTabelle.SelectedItem = "Position"
 
@@ -70,11 +56,11 @@ Public Class ConnectTests
     <Fact>
     Public Sub DatenSatzUpdate_SetztGetdateUndKalenderdatum()
         Using Boxen As New Dialoge()
-            Dialoge.Datenbank("Lager", Lager)
+            Dialoge.Datenbank("Lager", Dialoge.Lager)
             Dim Verbindung As String = CreateConnenctionSQL("localhost", "Lager", "1433", "sa", "", True)
 
             Assert.True(DatenSatzUpdate(Create_UpdateSQL_String("datetime", "Auftrag", "ID", "1", "Gedruckt", "jetzt"), Verbindung))
-            Assert.Equal(Today, CDate(Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag").Single()).Date)
+            Assert.Equal(Today, CDate(Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag WHERE ID = 1").Single()).Date)
 
             ' A date is written with CONVERT(..., 104), the German form that IsDate takes on a German system.
             Dim Kultur = Threading.Thread.CurrentThread.CurrentCulture
@@ -84,7 +70,7 @@ Public Class ConnectTests
             Finally
                 Threading.Thread.CurrentThread.CurrentCulture = Kultur
             End Try
-            Assert.Equal(#12/24/2026#, Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag").Single())
+            Assert.Equal(#12/24/2026#, Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag WHERE ID = 1").Single())
         End Using
     End Sub
 

@@ -26,6 +26,22 @@ Public Class Dialoge
         Uhr.Start()
     End Sub
 
+    Public Const Lager As String = "CREATE TABLE Auftrag (ID INT, Kunde VARCHAR(50), Status INT, Gedruckt DATETIME);" &
+        "CREATE TABLE Position (AuftragID INT, Artikel NVARCHAR(50), Menge FLOAT);" &
+        "INSERT INTO Auftrag VALUES (1, 'Meier', 1, NULL), (2, 'Huber', 1, NULL), (3, 'Schulz', 0, NULL);" &
+        "INSERT INTO Position VALUES (1, 'Schraube', 10), (1, 'Mutter', 20), (2, 'Nagel', 5), (3, 'Dübel', 7);"
+
+    ''' <summary>Starts the program on the database Lager and connects with the given print type.</summary>
+    Public Shared Function Verbinde(ByVal Datenbank As String, ByVal DruckTyp As String) As PowerAppPrinter.frmMain
+        Dialoge.Datenbank("Lager", Lager)
+        Dim Form = Dialoge.Starte()
+        Form.ComboBoxDruckType.SelectedItem = DruckTyp
+        Form.TextBoxSQL1.Text = "localhost"
+        Form.TextBoxSQL3.Text = Datenbank
+        Form.ButtonConnect.PerformClick()
+        Return Form
+    End Function
+
     Public Shared Function Starte() As PowerAppPrinter.frmMain
         Dim Form As New PowerAppPrinter.frmMain
         Form.Show()
