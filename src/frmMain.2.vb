@@ -664,7 +664,132 @@ Partial Public Class frmMain
 
     End Sub
 
+    ''' <summary>
+    ''' The number of the loaded profile; without one the user is asked to save first and 0 comes
+    ''' back.
+    ''' </summary>
+    Private Function GeladenesProfil() As Integer
+        If lblDataBaseNumer.Text = "" Then MsgBox("Bitte das Profil zuerst speichern", vbExclamation, PKtName)
+        Return CInt(Val(lblDataBaseNumer.Text))
+    End Function
+
+    ''' <summary>
+    ''' The layout of profile Nummer in the program's folder: a list project for Report, else a
+    ''' label project.
+    ''' </summary>
+    Private Function LayoutDatei(ByVal Nummer As Integer, ByVal Report As Boolean) As String
+        Return AddBackslash(Application.StartupPath, "\") & "Database" & Nummer & If(Report, ".lst", ".lbl")
+    End Function
+
+    Private Sub ButtonDesign_Click(sender As Object, e As EventArgs) Handles ButtonDesign.Click
+
+        Dim Nummer As Integer = GeladenesProfil()
+        If Nummer = 0 Then Exit Sub
+
+        Dim lokString As String = MyDataBaseConnection(cmbConnection.SelectedIndex)
+        Dim Report As Boolean = (ComboBoxDruckType.SelectedIndex = 1)
+
+        LL.DataSource = Nothing
+        LL.Variables.Clear()
+        LL.Fields.Clear()
+        Create_LL_Variables(LL, lokString, ComboBoxMasterTabelle.Text)
+        If Report Then Create_LL_Fields(LL, lokString, ComboBoxSlaveTabelle.Text)
+        LL.Design(If(Report, LlProject.List, LlProject.Label), LayoutDatei(Nummer, Report))
+
+    End Sub
+
+    ''' <summary>
+    ''' The same design through data binding: the columns come from the 1. Tabelle's command.
+    ''' </summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+
+        Dim Nummer As Integer = GeladenesProfil()
+        If Nummer = 0 Then Exit Sub
+
+        Dim Report As Boolean = (ComboBoxDruckType.SelectedIndex = 1)
+
+        LL.Variables.Clear()
+        LL.Fields.Clear()
+        LL.DataSource = CreateDbCommandSetDataProvider(ComboBoxMasterTabelle.Text, "", "", MyDataBaseConnection(cmbConnection.SelectedIndex))
+        LL.Design(If(Report, LlProject.List, LlProject.Label), LayoutDatei(Nummer, Report))
+
+    End Sub
+
+    Private Sub ButtonPrint_Click(sender As Object, e As EventArgs) Handles ButtonPrint.Click
+        Dim Nummer As Integer = GeladenesProfil()
+        If Nummer > 0 Then PrintDataBaseValues(Nummer, False)
+    End Sub
+
+    ''' <summary>
+    ''' Prints each record of profile Nummer whose watched field holds the searched value, and after
+    ''' each print sets that field to the value after print. Automatik (the timer) opens no dialog.
+    ''' </summary>
     Private Sub PrintDataBaseValues(ByVal Nummer As Integer, ByVal Automatik As Boolean)
+
+        Dim Section As String = "Database" & Nummer
+        Dim Report As Boolean = (Get_InI(Section, "DruckTyp") = "Report")
+        Dim MasterTabelle As String = Get_InI(Section, "MasterTabelle")
+        Dim SlaveTabelle As String = If(Report, Get_InI(Section, "SlaveTabelle"), "")
+        Dim KeyFeld As String = Get_InI(Section, If(Report, "MasterFeld", "IDFeld"))
+        Dim SlaveFeld As String = Get_InI(Section, "SlaveFeld")
+        Dim Feld As String = Get_InI(Section, "Feld")
+        Dim lokString As String = CreateConnenctionSQL(Get_InI(Section, "Server"), Get_InI(Section, "Datenbank"), Get_InI(Section, "Port"),
+                                                       Get_InI(Section, "Benutzername"), TestDecoding(Get_InI(Section, "Passwort")), Get_InI(Section, "Direkt") <> "1")
+        Dim FieldTyp As String = ""
+        Dim Keys As New List(Of String)
+
+        Running = True
+
+        Try
+            Dim cnn As New OleDbConnection(lokString)
+            Dim cmd As New OleDbCommand("SELECT TOP 1 [" & Feld & "] FROM [" & MasterTabelle & "]", cnn)
+            cnn.Open()
+
+            ' The watched field's type in the words of the Create_*SQL_String builders.
+            Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            Select Case reader.GetFieldType(0).Name
+                Case "String"
+                    FieldTyp = "varchar"
+                Case "Double", "Decimal"
+                    FieldTyp = "double"
+                Case "DateTime"
+                    FieldTyp = "datetime"
+                Case Else
+                    FieldTyp = "int"
+            End Select
+            reader.Close()
+
+            cmd.CommandText = Create_DistinctSQL_String(FieldTyp, MasterTabelle, SlaveTabelle, KeyFeld, SlaveFeld, Feld, Get_InI(Section, "Wert"))
+            reader = cmd.ExecuteReader()
+            Do While reader.Read
+                If reader.GetFieldType(0) Is GetType(String) Then
+                    Keys.Add("'" & SQLExpr(reader.Item(0)) & "'")
+                Else
+                    Keys.Add(reader.Item(0).ToString)
+                End If
+            Loop
+            reader.Close()
+            cnn.Close()
+
+            If Keys.Count = 0 And Not Automatik Then MsgBox("Keine Datensätze zum Drucken gefunden", vbInformation, PKtName)
+
+            For Each Key As String In Keys
+                LL.DataSource = Nothing
+                LL.Variables.Clear()
+                LL.Fields.Clear()
+                Print_LL_Variables(LL, lokString, MasterTabelle, Create_Select_String(MasterTabelle, KeyFeld, Key))
+                If Report Then Print_LL_Fields(LL, lokString, SlaveTabelle, Create_Select_String(SlaveTabelle, SlaveFeld, Key))
+                LL.Print(If(Report, LlProject.List, LlProject.Label), LayoutDatei(Nummer, Report))
+                ' Reached only after a print that did not fail.
+                DatenSatzUpdate(Create_UpdateSQL_String(FieldTyp, MasterTabelle, KeyFeld, Key, Feld, Get_InI(Section, "WertNachDruck")), lokString)
+            Next
+
+        Catch ex As Exception
+            If Not Automatik Then MsgBox(ex.Message, vbCritical, PKtName)
+        Finally
+            Running = False
+        End Try
+
     End Sub
 
 End Class

@@ -1,5 +1,7 @@
 ' Stand-in for List & Label 24 (combit.ListLabel24), a report designer and print engine that no
-' package registry serves. It keeps what the program hands it; it renders nothing.
+' package registry serves. It keeps what the program hands it and renders nothing: a design
+' saves the layout file with the names it was handed, a print appends the names and values to
+' a text file beside the layout (the layout's name with .txt), which takes the printer's place.
 Namespace Global.combit.ListLabel24
 
     Public Enum LlFieldType
@@ -9,6 +11,11 @@ Namespace Global.combit.ListLabel24
         [Date] = 4
         [Boolean] = 5
         FromTable = 6
+    End Enum
+
+    Public Enum LlProject
+        Label = 1
+        List = 2
     End Enum
 
     Public Enum DataBindingMode
@@ -42,6 +49,19 @@ Namespace Global.combit.ListLabel24
             Typen.Add(FieldType)
         End Sub
 
+        Public Sub Clear()
+            Namen.Clear()
+            Werte.Clear()
+            Typen.Clear()
+        End Sub
+
+        ''' <summary>
+        ''' One line a name, as "Art=Name" for a design or "Name=Value" for a print.
+        ''' </summary>
+        Friend Function Zeilen(ByVal Art As String, ByVal MitWerten As Boolean) As IEnumerable(Of String)
+            Return Namen.Select(Function(Name, i) If(MitWerten, Name & "=" & Werte(i), Art & "=" & Name))
+        End Function
+
     End Class
 
     Public Class ListLabel
@@ -67,9 +87,34 @@ Namespace Global.combit.ListLabel24
 
         Public ReadOnly Property Variables As New DataCollection
         Public ReadOnly Property Fields As New DataCollection
+        Public Property DataSource As Object
 
         Public Sub New(ByVal Container As System.ComponentModel.IContainer)
             Container.Add(Me)
+        End Sub
+
+        ''' <summary>
+        ''' Saves the layout ProjectFile with the names it offers: variables, fields and the columns of
+        ''' the DataSource's commands.
+        ''' </summary>
+        Public Sub Design(ByVal ProjectType As LlProject, ByVal ProjectFile As String)
+            Dim Layout As New List(Of String) From {"[" & ProjectType.ToString() & "]"}
+            Layout.AddRange(Variables.Zeilen("Variable", False))
+            Layout.AddRange(Fields.Zeilen("Field", False))
+            If TypeOf DataSource Is DataProviders.DbCommandSetDataProvider Then Layout.AddRange(CType(DataSource, DataProviders.DbCommandSetDataProvider).Spalten())
+            System.IO.File.WriteAllLines(ProjectFile, Layout)
+        End Sub
+
+        ''' <summary>
+        ''' Prints with the layout ProjectFile, which must exist: appends the variables and fields with
+        ''' their values to the layout's .txt file.
+        ''' </summary>
+        Public Sub Print(ByVal ProjectType As LlProject, ByVal ProjectFile As String)
+            If Not System.IO.File.Exists(ProjectFile) Then Throw New System.IO.FileNotFoundException("The project file " & ProjectFile & " was not found.", ProjectFile)
+            Dim Seite As New List(Of String) From {"[" & ProjectType.ToString() & " " & System.IO.Path.GetFileName(ProjectFile) & "]"}
+            Seite.AddRange(Variables.Zeilen("Variable", True))
+            Seite.AddRange(Fields.Zeilen("Field", True))
+            System.IO.File.AppendAllLines(System.IO.Path.ChangeExtension(ProjectFile, ".txt"), Seite)
         End Sub
 
     End Class
@@ -90,6 +135,21 @@ Namespace Global.combit.ListLabel24.DataProviders
             Commands.Add(Command)
             TableNames.Add(TableName)
         End Sub
+
+        ''' <summary>
+        ''' The columns of each command, as "Field=Table.Column".
+        ''' </summary>
+        Friend Function Spalten() As List(Of String)
+            Dim Liste As New List(Of String)
+            For c As Integer = 0 To Commands.Count - 1
+                Dim Leser As System.Data.OleDb.OleDbDataReader = Commands(c).ExecuteReader()
+                For i As Integer = 0 To Leser.FieldCount - 1
+                    Liste.Add("Field=" & TableNames(c) & "." & Leser.GetName(i))
+                Next
+                Leser.Close()
+            Next
+            Return Liste
+        End Function
 
     End Class
 

@@ -22,6 +22,7 @@ Public Class Dialoge
     Public Shared ReadOnly Dateien As New List(Of String)
 
     Public Sub New(Optional ByVal Ini As String = "")
+        Aufraeumen()
         File.WriteAllText(IniDatei, Ini)
         Uhr.Start()
     End Sub
@@ -39,6 +40,28 @@ Public Class Dialoge
         Form.TextBoxSQL1.Text = "localhost"
         Form.TextBoxSQL3.Text = Datenbank
         Form.ButtonConnect.PerformClick()
+        Return Form
+    End Function
+
+    ''' <summary>
+    ''' Fills a profile "Etiketten" on Lager: Auftrag keyed by ID (Label) or joined to Position on
+    ''' AuftragID (Report), watched field Status, 1 becomes 2.
+    ''' </summary>
+    Public Shared Function Profil(ByVal DruckTyp As String) As PowerAppPrinter.frmMain
+        Dim Form = Verbinde("Lager", DruckTyp)
+        Form.TextBoxSQL5.Text = "geheim"
+        Form.TextBoxSQL6.Text = "Etiketten"
+        Form.ComboBoxMasterTabelle.SelectedItem = "Auftrag"
+        Form.ComboBoxSlaveTabelle.SelectedItem = "Position"
+        Form.ComboBoxLabelIDField.SelectedItem = "ID"
+        Form.ComboBoxReportMaster.SelectedItem = "ID"
+        Form.ComboBoxReportSlave.SelectedItem = "AuftragID"
+        Form.ComboBoxLabelSearch.SelectedItem = "Status"
+        Form.ComboBoxReportSearch.SelectedItem = "Status"
+        Form.TextBoxLabelSearch.Text = "1"
+        Form.TextBoxReportSearch.Text = "1"
+        Form.TextBoxLabelReplace.Text = "2"
+        Form.TextBoxReportReplace.Text = "2"
         Return Form
     End Function
 
@@ -114,7 +137,12 @@ Public Class Dialoge
             Form.Close()
             Form.Dispose()
         Next
-        For Each Datei In Dateien.Append(IniDatei)
+        Aufraeumen()
+    End Sub
+
+    ''' <summary>Deletes mysystem.ini, the databases, and the layouts and print files.</summary>
+    Private Shared Sub Aufraeumen()
+        For Each Datei In Dateien.Append(IniDatei).Concat(Directory.GetFiles(Ordner, "Database*.*"))
             File.Delete(Datei)
         Next
     End Sub

@@ -2,19 +2,6 @@ Imports PowerAppPrinter.mdlMain
 
 Public Class ProfileTests
 
-    ''' <summary>Fills a Label profile on Auftrag: ID, watched field Status, 1 becomes 2.</summary>
-    Private Shared Function Etiketten() As PowerAppPrinter.frmMain
-        Dim Form = Dialoge.Verbinde("Lager", "Label")
-        Form.TextBoxSQL5.Text = "geheim"
-        Form.TextBoxSQL6.Text = "Etiketten"
-        Form.ComboBoxMasterTabelle.SelectedItem = "Auftrag"
-        Form.ComboBoxLabelIDField.SelectedItem = "ID"
-        Form.ComboBoxLabelSearch.SelectedItem = "Status"
-        Form.TextBoxLabelSearch.Text = "1"
-        Form.TextBoxLabelReplace.Text = "2"
-        Return Form
-    End Function
-
     Private Shared Function Menue(ByVal Form As PowerAppPrinter.frmMain) As IEnumerable(Of String)
         Return Form.DatabasesToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()
     End Function
@@ -22,7 +9,7 @@ Public Class ProfileTests
     <Fact>
     Public Sub Speichern_SchreibtDasProfilUndDasMenueLaedtEsWieder()
         Using Boxen As New Dialoge()
-            Dim Form = Etiketten()
+            Dim Form = Dialoge.Profil("Label")
             Form.ButtonSave.PerformClick()
 
             Assert.Equal("1", Form.lblDataBaseNumer.Text)
@@ -53,7 +40,7 @@ Public Class ProfileTests
     <Fact>
     Public Sub ZweitesProfil_WirdDatabase2UndGeladenesBleibtBeiSeinerNummer()
         Using Boxen As New Dialoge()
-            Dim Form = Etiketten()
+            Dim Form = Dialoge.Profil("Label")
             Form.ButtonSave.PerformClick()
 
             Form.NeuToolStripMenuItem.PerformClick()
@@ -88,7 +75,7 @@ Public Class ProfileTests
     <Fact>
     Public Sub Speichern_OhneTitel_WirdAbgelehnt()
         Using Boxen As New Dialoge()
-            Dim Form = Etiketten()
+            Dim Form = Dialoge.Profil("Label")
             Form.TextBoxSQL6.Text = ""
             Form.ButtonSave.PerformClick()
 

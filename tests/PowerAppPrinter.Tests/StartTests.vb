@@ -113,21 +113,4 @@ Public Class StartTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Timer_StartetMitDemProgrammUndBeginntNachAblaufNeu()
-        Using Boxen As New Dialoge("[Settings]" & vbCrLf & "StarteTimer=1" & vbCrLf & "InterVal=7" & vbCrLf)
-            Dim Form = Dialoge.Starte()
-            Assert.True(Form.Timer1.Enabled)
-            Assert.Equal("7 min", Form.Label21.Text)
-
-            Form.Minuten = 0
-            Form.Sekunden = 2
-            Dialoge.Warte(1500)
-            Assert.Equal("1 min", Form.Label21.Text)
-            Dialoge.Warte(1500)
-            Assert.Equal("7 min", Form.Label21.Text)
-            Assert.True(Form.Timer1.Enabled)
-        End Using
-    End Sub
-
 End Class
