@@ -123,16 +123,8 @@ Public Class PrintTests
     <Fact>
     Public Sub Timer_DrucktNachAblaufJedesProfilUndBeginntNeu()
         Using Boxen As New Dialoge("[Settings]" & vbCrLf & "StarteTimer=1" & vbCrLf & "InterVal=7" & vbCrLf)
-            Dim Form = Entworfen("Label")
-            Form.NeuToolStripMenuItem.PerformClick()
-            Form.ComboBoxDruckType.SelectedItem = "Report"
-            Form.ButtonConnect.PerformClick()
-            Form.TextBoxSQL6.Text = "Berichte"
-            Form.ComboBoxMasterTabelle.SelectedItem = "Auftrag"
-            Form.ComboBoxSlaveTabelle.SelectedItem = "Position"
-            Form.ComboBoxReportMaster.SelectedItem = "ID"
-            Form.ComboBoxReportSlave.SelectedItem = "AuftragID"
-            Form.ComboBoxReportSearch.SelectedItem = "Status"
+            Entworfen("Label").Close()
+            Dim Form = Dialoge.Profil("Report")
             Form.TextBoxReportSearch.Text = "0"
             Form.TextBoxReportReplace.Text = "3"
             Form.ButtonSave.PerformClick()

@@ -45,13 +45,11 @@ Public Class ProfileTests
 
             Form.NeuToolStripMenuItem.PerformClick()
             Assert.Empty(Form.ComboBoxMasterTabelle.Items)
-            Form.ComboBoxDruckType.SelectedItem = "Report"
-            Form.ButtonConnect.PerformClick()
+            Assert.Equal("", Form.lblDataBaseNumer.Text)
+            Form.Close()
+
+            Form = Dialoge.Profil("Report")
             Form.TextBoxSQL6.Text = "Berichte"
-            Form.ComboBoxMasterTabelle.SelectedItem = "Auftrag"
-            Form.ComboBoxSlaveTabelle.SelectedItem = "Position"
-            Form.ComboBoxReportMaster.SelectedItem = "ID"
-            Form.ComboBoxReportSlave.SelectedItem = "AuftragID"
             Form.ButtonSave.PerformClick()
 
             Assert.Equal({"Etiketten", "Berichte"}, Menue(Form))
