@@ -35,24 +35,21 @@ Namespace Global.combit.ListLabel24
     End Enum
 
     ''' <summary>
-    ''' Variables or fields: each Add keeps name, value and type in the order handed in.
+    ''' Variables or fields: each Add keeps name and value in the order handed in.
     ''' </summary>
     Public Class DataCollection
 
         Friend ReadOnly Namen As New List(Of String)
         Friend ReadOnly Werte As New List(Of String)
-        Friend ReadOnly Typen As New List(Of LlFieldType)
 
         Public Sub Add(ByVal Name As String, ByVal Value As String, ByVal FieldType As LlFieldType)
             Namen.Add(Name)
             Werte.Add(Value)
-            Typen.Add(FieldType)
         End Sub
 
         Public Sub Clear()
             Namen.Clear()
             Werte.Clear()
-            Typen.Clear()
         End Sub
 
         ''' <summary>
