@@ -113,4 +113,20 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SeriennummerAnfordern_BietetDieLaufwerksnummerAn()
+        Using Boxen As New Dialoge()
+            Dim Angeboten As String = Nothing
+            Boxen.Bei = Sub(Dialog)
+                            Angeboten = Dialog.Controls.OfType(Of TextBox)().Single().Text
+                            CType(Dialog.AcceptButton, Button).PerformClick()
+                        End Sub
+            Dialoge.Starte().SeriennummerAnfordernToolStripMenuItem.PerformClick()
+
+            Assert.NotEqual("", Angeboten)
+            Assert.Equal(HDDSerial, Angeboten)
+            Assert.Equal("PAP-" & HDDSerial, secretPhase)
+        End Using
+    End Sub
+
 End Class
