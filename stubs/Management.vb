@@ -14,7 +14,7 @@ Namespace Global.System.Management
 
         ''' <summary>Reads the disk that the path names; throws for any other path, as WMI does.</summary>
         Public Sub [Get]()
-            If Not Pfad.Replace(" ", "").Equals("win32_logicaldisk.deviceid=""c:""", StringComparison.OrdinalIgnoreCase) Then
+            If Not Pfad.Equals("win32_logicaldisk.deviceid=""c:""", StringComparison.OrdinalIgnoreCase) Then
                 Throw New ArgumentException("Ungültiger Objektpfad: " & Pfad)
             End If
             Dim Werte As Mono.Unix.Native.Statvfs
@@ -26,7 +26,6 @@ Namespace Global.System.Management
 
         Default Public ReadOnly Property Item(ByVal Name As String) As Object
             Get
-                If Seriennummer Is Nothing Then [Get]()
                 If Not Name.Equals("VolumeSerialNumber", StringComparison.OrdinalIgnoreCase) Then
                     Throw New ArgumentException("Unbekannte Eigenschaft: " & Name)
                 End If
