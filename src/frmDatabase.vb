@@ -51,16 +51,17 @@ Public Class frmDatabase
             Write_INI("Settings", "Minimized", "0")
         End If
 
-        ' Val then CInt rounds, e.g. "7.6" becomes 8; non-numeric text is replaced by 15. The
-        ' minimum of 5 is applied only when closing with Button1.
-        If IsNumeric(TextBox.Text) Then Write_INI("Settings", "InterVal", CInt(Val(TextBox.Text))) Else TextBox.Text = "15" : Write_INI("Settings", "InterVal", "15")
+        ' Val then CInt rounds, e.g. "7.6" becomes 8; text that is no number within the Integer range
+        ' is replaced by 15. Values below 5 are raised to 5, and the saved value is used at once.
+        If IsNumeric(TextBox.Text) AndAlso Math.Abs(Val(TextBox.Text)) < Integer.MaxValue Then MyInterVal = Math.Max(5, CInt(Val(TextBox.Text))) Else TextBox.Text = "15" : MyInterVal = 15
+        Write_INI("Settings", "InterVal", MyInterVal)
 
         Cursor.Current = Cursors.Default
         MsgBox("Einstellungen gespeichert", MsgBoxStyle.Information, PKtName)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If IsNumeric(TextBox.Text) Then MyInterVal = Val(TextBox.Text)
+        If IsNumeric(TextBox.Text) AndAlso Math.Abs(Val(TextBox.Text)) < Integer.MaxValue Then MyInterVal = Val(TextBox.Text)
         ' Values below 5 are raised to 5 and stored, e.g. 2 becomes 5.
         If MyInterVal < 5 Then MyInterVal = 5 : Write_INI("Settings", "InterVal", "5")
         Me.Close()

@@ -115,11 +115,11 @@ Module mdlDatabase
         Else
             Select Case FieldTyp
                 Case "money", "double"
-                    SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = " & Replace(UpDateValue, ",", ".") & ""
+                    SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = " & Str(Val(Replace(UpDateValue, ",", ".")))
                 Case "varchar", "nvarchar"
                     SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = '" & SQLExpr(UpDateValue) & "'"
                 Case "int"
-                    SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = " & UpDateValue & ""
+                    SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = " & CLng(Val(UpDateValue))
                 Case "datetime"
                     If IsDate(UpDateValue) Then
                         SQL = "UPDATE [" & MasterTabelle & "] SET [" & UpdateField & "] = " & DaoDat(UpDateValue)
@@ -175,7 +175,7 @@ Module mdlDatabase
                 Case "int"
                     SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IN (" & CLng(Val(SearchValue)) & "))"
                 Case "datetime"
-                    SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IS NULL)"
+                    SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IN (" & DaoDat(SearchValue) & "))"
             End Select
         End If
 
@@ -208,7 +208,7 @@ Module mdlDatabase
                 Case "int"
                     SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IN (" & CLng(Val(SearchValue)) & "))"
                 Case "datetime"
-                    SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IS NULL)"
+                    SQL = SQL & " WHERE ([" & MasterTabelle & "].[" & SearchField & "] IN (" & DaoDat(SearchValue) & "))"
             End Select
         End If
 
@@ -255,7 +255,7 @@ Module mdlDatabase
     Public Function CreateConnenctionODBC(DSNStrg As String, User As String, Passwort As String) As String
 
         Dim ConString As String = ""
-        If DSNStrg = "" Or User = "" Or Passwort = "" Then Return ""
+        If DSNStrg = "" Then Return ""
 
         ConString = "DSN=" & DSNStrg & ";"
         If User <> "" Then
@@ -429,6 +429,7 @@ Module mdlDatabase
             dbAccessConnector.Close()
 
         Catch ex As Exception
+            dbAccessConnector.Close()
             MessageBox.Show(ex.Message)
         End Try
 
@@ -459,6 +460,7 @@ Module mdlDatabase
             dbOdbcConnection.Close()
 
         Catch ex As Exception
+            dbOdbcConnection.Close()
             MessageBox.Show(ex.Message)
         End Try
 
@@ -489,6 +491,7 @@ Module mdlDatabase
             dbOdbcConnection.Close()
 
         Catch ex As Exception
+            dbOdbcConnection.Close()
             MessageBox.Show(ex.Message)
         End Try
 
@@ -520,6 +523,8 @@ Module mdlDatabase
             dbSqlConnection.Close()
 
         Catch ex As Exception
+            dbSqlConnection.Close()
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
@@ -546,6 +551,7 @@ Module mdlDatabase
             sqlCon.Close()
             DatenSatzUpdate = True
         Catch ex As Exception
+            sqlCon.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -582,6 +588,7 @@ Module mdlDatabase
                     TesteSQLString = True
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Throw
                 End Try
                 dbConnector.Close()
                 TesteSQLString = True
@@ -658,6 +665,7 @@ Module mdlDatabase
             dbConnection.Close()
             dbFieldExists = True
         Catch ex As Exception
+            dbConnection.Close()
             dbFieldExists = False
         End Try
 
@@ -678,6 +686,7 @@ Module mdlDatabase
             dbConnection.Close()
             dbTableExists = True
         Catch ex As Exception
+            dbConnection.Close()
             dbTableExists = False
         End Try
 

@@ -54,7 +54,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub DatenSatzUpdate_SetztGetdateUndKalenderdatum()
+    Public Sub DatenSatzUpdate_SetztGetdateKalenderdatumUndZahl()
         Using Boxen As New Dialoge()
             Dialoge.Datenbank("Lager", Dialoge.Lager)
             Dim Verbindung As String = CreateConnenctionSQL("localhost", "Lager", "1433", "sa", "", True)
@@ -71,6 +71,22 @@ Public Class ConnectTests
                 Threading.Thread.CurrentThread.CurrentCulture = Kultur
             End Try
             Assert.Equal(#12/24/2026#, Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag WHERE ID = 1").Single())
+
+            ' An int field takes the number that Val reads, as the search value does, not the text.
+            Assert.True(DatenSatzUpdate(Create_UpdateSQL_String("int", "Auftrag", "ID", "1", "Status", "2,5"), Verbindung))
+            Assert.Equal(2L, Dialoge.Werte("Lager", "SELECT Status FROM Auftrag WHERE ID = 1").Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TesteSQLString_GibtFuerEineFehlerhafteAbfrageFalse()
+        Using Boxen As New Dialoge()
+            Dialoge.Datenbank("Lager", Dialoge.Lager)
+            Dim Verbindung As String = CreateConnenctionSQL("localhost", "Lager", "1433", "sa", "", True)
+
+            Assert.True(TesteSQLString("SELECT * FROM Auftrag", Verbindung))
+            Assert.False(TesteSQLString("SELECT * FROM Fehlt", Verbindung))
+            Assert.Single(Boxen.Meldungen)
         End Using
     End Sub
 

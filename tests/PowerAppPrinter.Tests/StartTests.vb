@@ -75,7 +75,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Einstellungsdialog_SpeichertUndHebtIntervallBeimSchliessenAuf5()
+    Public Sub Einstellungsdialog_SpeichertUndHebtIntervallAuf5()
         Using Boxen As New Dialoge()
             Dialoge.Starte()
             Dim Dialog As New PowerAppPrinter.frmDatabase
@@ -88,7 +88,7 @@ Public Class StartTests
             Assert.Equal({"Einstellungen gespeichert"}, Boxen.Meldungen)
             Assert.Equal("1", Get_InI("Settings", "StarteTimer"))
             Assert.Equal("1", Get_InI("Settings", "Minimized"))
-            Assert.Equal("3", Get_InI("Settings", "InterVal"))
+            Assert.Equal("5", Get_InI("Settings", "InterVal"))
 
             Dialog.Button1.PerformClick()
             Assert.Equal(5, MyInterVal)
