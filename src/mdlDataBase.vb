@@ -9,7 +9,7 @@ Module mdlDatabase
 
     'Ermitteln von SQL Lock and Cursor Konstanten 
     Public Const adOpenDynamic = 2
-    Public Const adOpenForwordOnly = 0
+    Public Const adOpenForwardOnly = 0
     Public Const adOpenKeyset = 1
     Public Const adOpenStatic = 3
     Public Const adLockBatchOptimistic = 4
@@ -57,7 +57,7 @@ Module mdlDatabase
     Public Const adLongVarWChar As Short = 203
     Public Const adVarBinary As Short = 204
     Public Const adLongVarBinary As Short = 205
-    Public Const AdArray As Short = &H2000
+    Public Const adArray As Short = &H2000
 
     ' ParameterDirectionEnum values
     Public Const adParamUnknown As Short = 0
@@ -222,8 +222,7 @@ Module mdlDatabase
         Dim provider As New DbCommandSetDataProvider()
 
 
-        Dim ConStringTemp = myConnectionString
-        Dim Con1 As New OleDbConnection(ConStringTemp)
+        Dim Con1 As New OleDbConnection(myConnectionString)
         Con1.Open()
 
         If myField <> "" And MyValue <> "" Then
@@ -407,7 +406,6 @@ Module mdlDatabase
     Public Function List_AccessTables(cmb As ComboBox, ConnectionStrg As String) As Boolean
 
         Dim dbAccessConnector As New OleDbConnection()
-        Dim dBCommand As New OleDbCommand()
 
         cmb.Items.Clear()
         cmb.Items.Add("Bitte wählen")
@@ -438,9 +436,6 @@ Module mdlDatabase
     Public Function List_ViewsODBC(cmb As ComboBox, ConnectionStrg As String) As Boolean
 
         Dim dbOdbcConnection As New OdbcConnection()
-        Dim dBCommand As New OdbcCommand()
-        Dim A As Integer = 0
-        Dim Tabellenname As String = ""
 
         cmb.Items.Clear()
         cmb.Items.Add("Bitte wählen")
@@ -469,9 +464,6 @@ Module mdlDatabase
     Public Function List_TablesODBC(cmb As ComboBox, ConnectionStrg As String) As Boolean
 
         Dim dbOdbcConnection As New OdbcConnection()
-        Dim dBCommand As New OdbcCommand()
-        Dim A As Integer = 0
-        Dim Tabellenname As String = ""
 
         cmb.Items.Clear()
         cmb.Items.Add("Bitte wählen")
@@ -582,8 +574,6 @@ Module mdlDatabase
                     dBCommand.CommandText = SQLStrg
                     dBCommand.Connection = dbConnector
                     Dim drow As OleDbDataReader = dBCommand.ExecuteReader
-                    If drow.HasRows Then
-                    End If
                     drow.Close()
                     TesteSQLString = True
                 Catch ex As Exception
@@ -633,13 +623,13 @@ Module mdlDatabase
     Public Function dbRowExist(ByVal SQL As String, Con As OleDbConnection) As Boolean
 
         dbRowExist = False
-        Dim odbcCmd As New OleDbCommand
-        odbcCmd.Connection = Con
+        Dim dBCommand As New OleDbCommand
+        dBCommand.Connection = Con
 
-        odbcCmd.CommandText = SQL
+        dBCommand.CommandText = SQL
 
         Try
-            Dim drow As OleDbDataReader = odbcCmd.ExecuteReader
+            Dim drow As OleDbDataReader = dBCommand.ExecuteReader
             If drow.HasRows Then
                 dbRowExist = True
             End If
@@ -653,14 +643,13 @@ Module mdlDatabase
     Public Function dbFieldExists(FieldName As String, TableName As String, ConnectionStrg As String) As Boolean
 
         Dim dbConnection As New OleDbConnection(ConnectionStrg)
-        Dim odbcCmd As New OleDbCommand
-        dbConnection.ConnectionString = ConnectionStrg
-        odbcCmd.Connection = dbConnection
+        Dim dBCommand As New OleDbCommand
+        dBCommand.Connection = dbConnection
 
-        odbcCmd.CommandText = "SELECT TOP 1 [" & FieldName & "] FROM " & TableName
+        dBCommand.CommandText = "SELECT TOP 1 [" & FieldName & "] FROM " & TableName
         Try
             dbConnection.Open()
-            Dim drow As OleDbDataReader = odbcCmd.ExecuteReader
+            Dim drow As OleDbDataReader = dBCommand.ExecuteReader
             drow.Close()
             dbConnection.Close()
             dbFieldExists = True
@@ -674,14 +663,13 @@ Module mdlDatabase
     Public Function dbTableExists(TableName As String, ConnectionStrg As String) As Boolean
 
         Dim dbConnection As New OleDbConnection(ConnectionStrg)
-        Dim odbcCmd As New OleDbCommand
-        dbConnection.ConnectionString = ConnectionStrg
-        odbcCmd.Connection = dbConnection
+        Dim dBCommand As New OleDbCommand
+        dBCommand.Connection = dbConnection
 
-        odbcCmd.CommandText = "SELECT TOP 1 * FROM [" & TableName & "]"
+        dBCommand.CommandText = "SELECT TOP 1 * FROM [" & TableName & "]"
         Try
             dbConnection.Open()
-            Dim drow As OleDbDataReader = odbcCmd.ExecuteReader
+            Dim drow As OleDbDataReader = dBCommand.ExecuteReader
             drow.Close()
             dbConnection.Close()
             dbTableExists = True
