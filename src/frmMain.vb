@@ -30,8 +30,7 @@ Partial Public Class frmMain
     Private Sub Create_DataBase_Menu()
 
         Dim mValue As String = ""
-        Dim i As Integer = 0
-        i = 1
+        Dim i As Integer = 1
 
         mValue = Get_InI("Database" & i, "Titel")
 
@@ -91,9 +90,7 @@ Partial Public Class frmMain
 
 
         Dim SerNum As String = ""
-        Dim Tried As Boolean = False
         Dim StartPath As String = ""
-        Dim cc As String = ""
 
         VerSchlüsslePasswörter = True
 
@@ -242,15 +239,7 @@ Partial Public Class frmMain
         End If
 
 
-        If URLErreichbar("www.google.de") Then
-
-            cc = cc
-
-        Else
-
-            cc = cc
-
-        End If
+        URLErreichbar("www.google.de")
 
 
     End Sub
@@ -261,10 +250,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SyncMyDataBases()
 
-        Dim I As Integer = 0
+        Dim I As Integer = 1
         Dim mValue As String = ""
-
-        I = 1
 
         mValue = Get_InI("Database" & I, "Titel")
 
@@ -287,7 +274,6 @@ Partial Public Class frmMain
     Private Sub ConnectNewDataBase()
 
         Dim lokString As String = ""
-        Dim i As Integer
         Dim c As Boolean = False
 
         If cmbConnection.Text = "" Then
@@ -310,8 +296,7 @@ Partial Public Class frmMain
         '###################################################################################################
         '------------------------->   CONNECTION TESTEN
 
-        i = cmbConnection.SelectedIndex
-        Select Case i
+        Select Case cmbConnection.SelectedIndex
 
             Case 0 ' SQL
                 c = TestConnection(lokString)
@@ -399,19 +384,11 @@ Partial Public Class frmMain
     Private Function MyDataBaseConnection(ByVal MyValue As Integer) As String
 
         Dim mReturn As String = ""
-        Dim c As Boolean
-
-        If CheckBox1.Checked Then
-            c = False
-
-        Else
-            c = True
-        End If
 
         Select Case MyValue
 
             Case 0 ' SQL
-                mReturn = CreateConnenctionSQL(TextBoxSQL1.Text, TextBoxSQL3.Text, TextBoxSQL2.Text, TextBoxSQL4.Text, TextBoxSQL5.Text, c)
+                mReturn = CreateConnenctionSQL(TextBoxSQL1.Text, TextBoxSQL3.Text, TextBoxSQL2.Text, TextBoxSQL4.Text, TextBoxSQL5.Text, Not CheckBox1.Checked)
             Case 1 ' ODBC
                 mReturn = CreateConnenctionODBC(TextBoxODBC1.Text, TextBoxODBC2.Text, TextBoxODBC3.Text)
             Case 2 ' Access
