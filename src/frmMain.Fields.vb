@@ -37,12 +37,12 @@ Partial Public Class frmMain
     Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
 
     ''' <summary>
-    ''' Running and TimmerStartet start False, and Minuten and Sekunden start at 0. All five are
+    ''' Running and TimerStartet start False, and Minuten and Sekunden start at 0. All five are
     ''' Public, so any code holding this form can change them between reads.
     ''' </summary>
     Public CancelRunning As Boolean = False
     Public Running As Boolean
-    Public TimmerStartet As Boolean
+    Public TimerStartet As Boolean
     Public Minuten As Integer
     Public Sekunden As Integer
 

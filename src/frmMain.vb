@@ -378,7 +378,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' CheckBox1 ticked passes False to CreateConnenctionSQL. An index other than 0 to 2 returns
+    ''' CheckBox1 ticked passes False to CreateConnectionSQL. An index other than 0 to 2 returns
     ''' "", which ConnectNewDataBase rejects.
     ''' </summary>
     Private Function MyDataBaseConnection(ByVal MyValue As Integer) As String
@@ -388,11 +388,11 @@ Partial Public Class frmMain
         Select Case MyValue
 
             Case 0 ' SQL
-                mReturn = CreateConnenctionSQL(TextBoxSQL1.Text, TextBoxSQL3.Text, TextBoxSQL2.Text, TextBoxSQL4.Text, TextBoxSQL5.Text, Not CheckBox1.Checked)
+                mReturn = CreateConnectionSQL(TextBoxSQL1.Text, TextBoxSQL3.Text, TextBoxSQL2.Text, TextBoxSQL4.Text, TextBoxSQL5.Text, Not CheckBox1.Checked)
             Case 1 ' ODBC
-                mReturn = CreateConnenctionODBC(TextBoxODBC1.Text, TextBoxODBC2.Text, TextBoxODBC3.Text)
+                mReturn = CreateConnectionODBC(TextBoxODBC1.Text, TextBoxODBC2.Text, TextBoxODBC3.Text)
             Case 2 ' Access
-                mReturn = CreateConnenctionAccess(Label22.Text, TextBoxAccess1.Text)
+                mReturn = CreateConnectionAccess(Label22.Text, TextBoxAccess1.Text)
 
         End Select
 
@@ -477,7 +477,7 @@ Partial Public Class frmMain
     Private Sub StartmyTimer(ByVal Starten As Boolean)
 
         If Starten Then
-            TimmerStartet = True
+            TimerStartet = True
             Minuten = MyInterVal
             Sekunden = 0
             Label21.Text = Minuten & " min"
@@ -485,14 +485,14 @@ Partial Public Class frmMain
             ButtonTimer.Text = "Stoppe Timer"
         Else
             Timer1.Stop()
-            TimmerStartet = False
+            TimerStartet = False
             ButtonTimer.Text = "Starte Timer"
         End If
 
     End Sub
 
     Private Sub ButtonTimer_Click(sender As Object, e As EventArgs) Handles ButtonTimer.Click
-        StartmyTimer(Not TimmerStartet)
+        StartmyTimer(Not TimerStartet)
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
@@ -511,7 +511,7 @@ Partial Public Class frmMain
             ' The countdown waits while the profiles print, so that a tick does not start them again.
             Timer1.Stop()
             If Not Running Then SyncMyDataBases()
-            If TimmerStartet Then StartmyTimer(True)
+            If TimerStartet Then StartmyTimer(True)
         End If
 
     End Sub
@@ -710,7 +710,7 @@ Partial Public Class frmMain
         Dim KeyFeld As String = Get_InI(Section, If(Report, "MasterFeld", "IDFeld"))
         Dim SlaveFeld As String = Get_InI(Section, "SlaveFeld")
         Dim Feld As String = Get_InI(Section, "Feld")
-        Dim lokString As String = CreateConnenctionSQL(Get_InI(Section, "Server"), Get_InI(Section, "Datenbank"), Get_InI(Section, "Port"),
+        Dim lokString As String = CreateConnectionSQL(Get_InI(Section, "Server"), Get_InI(Section, "Datenbank"), Get_InI(Section, "Port"),
                                                        Get_InI(Section, "Benutzername"), TestDecoding(Get_InI(Section, "Passwort")), Get_InI(Section, "Direkt") <> "1")
         Dim FieldTyp As String = ""
         Dim Keys As New List(Of String)

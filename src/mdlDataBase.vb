@@ -251,7 +251,7 @@ Module mdlDatabase
 
     End Function
 
-    Public Function CreateConnenctionODBC(DSNStrg As String, User As String, Passwort As String) As String
+    Public Function CreateConnectionODBC(DSNStrg As String, User As String, Passwort As String) As String
 
         Dim ConString As String = ""
         If DSNStrg = "" Then Return ""
@@ -268,7 +268,7 @@ Module mdlDatabase
 
     End Function
 
-    Public Function CreateConnenctionAccess(Path As String, Passwort As String) As String
+    Public Function CreateConnectionAccess(Path As String, Passwort As String) As String
 
         Dim ConString As String = ""
         If Path = "" Then Return ""
@@ -284,7 +284,7 @@ Module mdlDatabase
 
     End Function
 
-    Public Function CreateConnenctionSQL(Server As String, Database As String, Port As String, Username As String, Passwort As String, Direkt As Boolean) As String
+    Public Function CreateConnectionSQL(Server As String, Database As String, Port As String, Username As String, Passwort As String, Direkt As Boolean) As String
 
         Dim ConString As String = ""
         Dim MyServerString As String = ""
@@ -305,7 +305,7 @@ Module mdlDatabase
 
     End Function
 
-    Public Function CreateConnenctionOracle(Server As String, Database As String, Username As String, Passwort As String) As String
+    Public Function CreateConnectionOracle(Server As String, Database As String, Username As String, Passwort As String) As String
 
         Dim ConString As String = ""
 
@@ -549,13 +549,13 @@ Module mdlDatabase
 
     End Function
 
-    Public Function ExceuteQuery(SQLStrg As String, cmdto As OleDbCommand) As Boolean
+    Public Function ExecuteQuery(SQLStrg As String, cmdto As OleDbCommand) As Boolean
         Try
             cmdto.CommandText = SQLStrg
             cmdto.ExecuteNonQuery()
-            ExceuteQuery = True
+            ExecuteQuery = True
         Catch ex As Exception
-            ExceuteQuery = False
+            ExecuteQuery = False
         End Try
     End Function
 

@@ -57,7 +57,7 @@ Public Class ConnectTests
     Public Sub DatenSatzUpdate_SetztGetdateKalenderdatumUndZahl()
         Using Boxen As New Dialoge()
             Dialoge.Datenbank("Lager", Dialoge.Lager)
-            Dim Verbindung As String = CreateConnenctionSQL("localhost", "Lager", "1433", "sa", "", True)
+            Dim Verbindung As String = CreateConnectionSQL("localhost", "Lager", "1433", "sa", "", True)
 
             Assert.True(DatenSatzUpdate(Create_UpdateSQL_String("datetime", "Auftrag", "ID", "1", "Gedruckt", "jetzt"), Verbindung))
             Assert.Equal(Today, CDate(Dialoge.Werte("Lager", "SELECT Gedruckt FROM Auftrag WHERE ID = 1").Single()).Date)
@@ -82,7 +82,7 @@ Public Class ConnectTests
     Public Sub TesteSQLString_GibtFuerEineFehlerhafteAbfrageFalse()
         Using Boxen As New Dialoge()
             Dialoge.Datenbank("Lager", Dialoge.Lager)
-            Dim Verbindung As String = CreateConnenctionSQL("localhost", "Lager", "1433", "sa", "", True)
+            Dim Verbindung As String = CreateConnectionSQL("localhost", "Lager", "1433", "sa", "", True)
 
             Assert.True(TesteSQLString("SELECT * FROM Auftrag", Verbindung))
             Assert.False(TesteSQLString("SELECT * FROM Fehlt", Verbindung))
